@@ -94,8 +94,8 @@ void ZenraroControlDriver(int unit, uint16_t command, double start, double stop,
 
 /* The stand-in unit loops back: the parameter is the result and the sent bytes come back. */
 void ZenraroFunction(int unit, uint16_t function_command, double parameter, const uint8_t *send, uint32_t send_space,
-    double *result, uint8_t **received, uint32_t received_space, void *error_out)
+    double *result, uint8_t *received, uint32_t received_space, void *error_out)
 {
     *result = parameter;
-    memcpy(*received, send, send_space < received_space ? send_space : received_space);
+    memcpy(received, send, send_space < received_space ? send_space : received_space);
 }

@@ -19,7 +19,7 @@ Public Class Zenraro_control
 
     Public Declare Auto Sub ZenraroFunction Lib "Zenraro Control Driver.dll" (ByVal AcquisitionUnit As Integer, ByVal FunctionCommand As UShort, _
        ByVal ByValParameter As Double, ByVal LinkDataSend() As Byte, ByVal LinkDataSendAllocSpace As UInteger, _
-       ByRef FunctionResult As Double, ByRef LinkDataReceived() As Byte, ByVal LinkDataReceivedAllocSpace As UInteger, _
+       ByRef FunctionResult As Double, ByVal LinkDataReceived() As Byte, ByVal LinkDataReceivedAllocSpace As UInteger, _
        ByRef errorOut As ZENRARO_ERROR)
 
     ''' <summary>
