@@ -360,7 +360,6 @@ Public Class zenraro_intf
         Dim result As String = "                   "
         Dim exp As Integer
         Dim isneg As Boolean = False
-        Dim sfx As Integer
         If value < 0 Then
             value = -value
             isneg = True
@@ -370,11 +369,11 @@ Public Class zenraro_intf
             ' one prefix.
             exp = CInt(Math.Log10(value))
             If exp > 0 Then
-                exp = ((CInt(exp) \ 3) * 3)
+                exp = ((exp \ 3) * 3)
             Else
                 ' Zero and negative exponents go down to a multiple of 3, so -2 becomes -3 and 0
                 ' also becomes -3.
-                exp = ((-(CInt(exp)) + 3) \ 3) * (-3)
+                exp = ((-exp + 3) \ 3) * (-3)
             End If
 
             value *= 10 ^ -(exp)
@@ -394,7 +393,7 @@ Public Class zenraro_intf
 
         ' The prefix index is (exp + 24) / 3, so exp = 0 selects the blank between m and k.
         If (exp >= -24) And (exp <= 24) Then
-            result = String.Format("{0:f" + (digits - 1).ToString + "}", value) + "yzafpnum kMGTPEZY".Chars(CInt((exp - -24) / 3))
+            result = String.Format("{0:f" + (digits - 1).ToString + "}", value) + "yzafpnum kMGTPEZY".Chars(CInt((exp + 24) / 3))
 
         End If
         ' In case of a value beyond the prefix range, return a string filled with blanks
