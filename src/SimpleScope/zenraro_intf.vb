@@ -117,7 +117,7 @@ Public Class zenraro_intf
 
     Public Function scope_init() As UInt16
         ' set up for a single acquisition capturing one division of a sine wave.
-        acquire.AcquireMode = 1
+        acquire.AcquireMode = acq_auto
         acquire.AcquisitionMode = 1
         acquire.Acquirer = 4    ' a system with 8 MHz samples per second, 2 channels and a samples size of 8K samples
         acquire.TransferChans = 2
@@ -152,7 +152,7 @@ Public Class zenraro_intf
         acquire.StopTime = 5.0E-03
         acquire.Port = 0
 
-        acquire.NumDivisions = 10
+        acquire.NumDivisions = t_divisions
         acquire.NumSeqFrames = 1
         acquire.NumBuffers = 2
 
@@ -174,7 +174,7 @@ Public Class zenraro_intf
         acquire.TriggerCount = 1
 
         acquire.Trig2Slope = 0
-        acquire.Trig2SourceChan = 0
+        acquire.Trig2SourceChan = trig_chan_a
         acquire.Trig2Level = 0
 
         acquire.DigPattern2Rqd = 0  ' no pattern required, so don't care
